@@ -154,7 +154,7 @@ Public Class Manager
                             temp.PHEDescription = key(1)
                         ElseIf part = "Action".ToUpper Then
                             tempact = New SELVEREN.Objects.Action
-                            tempact.Action = key(1)
+                            tempact.a = key(1)
                             temp.Actions.Add(tempact)
                             tempact = Nothing
                         End If
@@ -230,7 +230,7 @@ Public Class Manager
 
                 ' An action has the form "PATH|type". A missing "|" makes subdata2(1) throw,
                 ' which stops the whole run.
-                subdata2 = temp2.Action.Split("|")
+                subdata2 = temp2.a.Split("|")
                 subdata = subdata2(0).Split("\")
 
                 subkey = subdata2(1).Trim
