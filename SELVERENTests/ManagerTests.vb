@@ -118,6 +118,10 @@ Public Class ManagerTests
         Assert.Contains("del """ & Path.Combine(history, "MSHist01") & "\index.dat""", lines)
         Assert.Equal("del ""C:\Documents and Settings\" & user & "\UserData\index.dat""", lines.Last)
 
+        Directory.Delete(history, True)
+        man.CreateIndexDatCleanBat()
+        Assert.Equal(2, File.ReadAllLines(bat).Length)
+
         Const Run As String = "Software\Microsoft\Windows\CurrentVersion\Run"
         reg.WriteRegistry(RegistryHive.LocalMachine, Run, "Clean" & user & "Index.dat", "other.bat")
         man.RemoveIndexDatRegEntry()

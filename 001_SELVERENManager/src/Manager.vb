@@ -90,6 +90,7 @@ Public Class Manager
 
         Try
             sw = File.CreateText("C:\Program Files\ValroVex\PrivacyHistoryEraser\Clean" & Environment.UserName & ".bat")
+            sw.AutoFlush = True
 
             sw.WriteLine("del " & Chr(34) & "C:\Documents and Settings\" & Environment.UserName & "\Cookies\index.dat" & Chr(34))
             sw.WriteLine("del " & Chr(34) & "C:\Documents and Settings\" & Environment.UserName & "\Local Settings\History\History.IE5\index.dat" & Chr(34))
