@@ -2,29 +2,10 @@ Imports System.IO
 Imports Microsoft.Win32
 Imports Xunit
 
-''' <summary>
-''' The Manager works on folders and a Plug-Ins folder relative to the current folder here, so
-''' every test runs in a fresh temporary folder of its own.
-''' </summary>
 Public Class ManagerTests
-    Implements IDisposable
+    Inherits WorkFolderTest
 
-    Private Const Settings As String = "Software\ValroVex\PrivacyHistoryEraser"
     Private ReadOnly man As New SELVEREN.Manager.Manager
-    Private ReadOnly reg As New SELVEREN.Registry.Registry
-    Private ReadOnly startFolder As String = Environment.CurrentDirectory
-    Private ReadOnly workFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-    Private ReadOnly user As String = Environment.UserName
-
-    Public Sub New()
-        Directory.CreateDirectory(workFolder)
-        Environment.CurrentDirectory = workFolder
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Environment.CurrentDirectory = startFolder
-        Directory.Delete(workFolder, True)
-    End Sub
 
     <Fact>
     Public Sub ToBoolRules()
@@ -70,11 +51,10 @@ Public Class ManagerTests
     Public Sub GetPlugInsReadsEveryFileOfThePlugInsFolder()
         Assert.Equal(0, man.GetPlugIns.Count)
 
-        Directory.CreateDirectory("Plug-Ins")
-        File.WriteAllLines(Path.Combine("Plug-Ins", "app.txt"), {
+        WritePlugIn(
             "appname=Editor", "AppVersion=2.0=beta", "APPPUBLISHER=Maker", "PHEPublisher=Writer",
             "PHEDescription=Cleans the editor", "Not a key", "Action=HKEY_CURRENT_USER\Software\Editor\Recent|1",
-            "Action=HKEY_CURRENT_USER\Software\Editor\MRU|2"})
+            "Action=HKEY_CURRENT_USER\Software\Editor\MRU|2")
         File.WriteAllText(Path.Combine("Plug-Ins", "empty.ini"), "")
 
         Dim plugins As Collection = man.GetPlugIns
@@ -94,9 +74,7 @@ Public Class ManagerTests
         reg.WriteRegistry(RegistryHive.CurrentUser, "Software\Editor", "Recent", "file.txt")
         reg.WriteRegistry(RegistryHive.CurrentUser, "Software\Editor", "Kept", "yes")
         reg.WriteRegistry(RegistryHive.CurrentUser, "Software\Editor\MRU\Deep", "a", "file.txt")
-        Directory.CreateDirectory("Plug-Ins")
-        File.WriteAllLines(Path.Combine("Plug-Ins", "app.txt"), {
-            "Action=HKEY_CURRENT_USER\Software\Editor\Recent|1", "Action=HKEY_CURRENT_USER\Software\Editor\MRU|2"})
+        WritePlugIn("Action=HKEY_CURRENT_USER\Software\Editor\Recent|1", "Action=HKEY_CURRENT_USER\Software\Editor\MRU|2")
 
         man.DeletePlugIns(man.GetPlugIns)
 

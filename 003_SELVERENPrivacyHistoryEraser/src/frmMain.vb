@@ -35,6 +35,9 @@ Public Class frmMain
     ''' that already use both.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono raises Load again each time a ShowInTaskbar change recreates the window's handle;
+        ' the window is built once.
+        If Not man Is Nothing Then Exit Sub
         man = New Manager.Manager
         reg = New Registry.Registry
         Initialize()
