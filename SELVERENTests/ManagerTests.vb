@@ -18,16 +18,16 @@ Public Class ManagerTests
     End Sub
 
     <Fact>
-    Public Sub EraseRecDocsClearsRunMRUOnlyWhileItsFlagIsOn()
-        reg.WriteRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU", "a", "notepad")
+    Public Sub EraseRecDocsClearsRecentDocsOnlyWhileItsFlagIsOn()
+        reg.WriteRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\RecentDocs", "a", "notepad")
 
         reg.WriteRegistry(RegistryHive.CurrentUser, Settings, "MyRecentDocs", 0)
         man.EraseRecDocs()
-        Assert.Equal("notepad", reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU", "a"))
+        Assert.Equal("notepad", reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\RecentDocs", "a"))
 
         reg.WriteRegistry(RegistryHive.CurrentUser, Settings, "MyRecentDocs", 1)
         man.EraseRecDocs()
-        Assert.Null(Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU"))
+        Assert.Null(Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\RecentDocs"))
     End Sub
 
     <Fact>
@@ -74,13 +74,18 @@ Public Class ManagerTests
         reg.WriteRegistry(RegistryHive.CurrentUser, "Software\Editor", "Recent", "file.txt")
         reg.WriteRegistry(RegistryHive.CurrentUser, "Software\Editor", "Kept", "yes")
         reg.WriteRegistry(RegistryHive.CurrentUser, "Software\Editor\MRU\Deep", "a", "file.txt")
-        WritePlugIn("Action=HKEY_CURRENT_USER\Software\Editor\Recent|1", "Action=HKEY_CURRENT_USER\Software\Editor\MRU|2")
+        reg.WriteRegistry(RegistryHive.CurrentUser, "Software\Editor\" & user, "Recent", "file.txt")
+        reg.WriteRegistry(RegistryHive.CurrentUser, "Software\Editor\" & user & "\MRU", "a", "file.txt")
+        WritePlugIn("Action=HKEY_CURRENT_USER\Software\Editor\Recent|1", "Action=HKEY_CURRENT_USER\Software\Editor\MRU|2",
+                    "Action=HKEY_CURRENT_USER\Software\Editor\[USER]\Recent|1", "Action=HKEY_CURRENT_USER\Software\Editor\[USER]\MRU|2")
 
         man.DeletePlugIns(man.GetPlugIns)
 
         Assert.Null(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Editor", "Recent"))
         Assert.Equal("yes", reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Editor", "Kept"))
         Assert.Null(Registry.CurrentUser.OpenSubKey("Software\Editor\MRU"))
+        Assert.Null(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Editor\" & user, "Recent"))
+        Assert.Null(Registry.CurrentUser.OpenSubKey("Software\Editor\" & user & "\MRU"))
     End Sub
 
     <Fact>

@@ -9,7 +9,7 @@ Public Class Manager
         ' Each Erase method acts only when its flag under the HKCU settings key reads as true
         ' through ToBool. The others follow the same pattern.
         If ToBool(reg.ReadRegistry(Microsoft.Win32.RegistryHive.CurrentUser, "Software\ValroVex\PrivacyHistoryEraser", "MyRecentDocs")) = True Then
-            reg.DeleteRegistrySubKey(Microsoft.Win32.RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer", "RunMRU")
+            reg.DeleteRegistrySubKey(Microsoft.Win32.RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer", "RecentDocs")
         End If
     End Sub
 
@@ -90,7 +90,6 @@ Public Class Manager
 
         Try
             sw = File.CreateText("C:\Program Files\ValroVex\PrivacyHistoryEraser\Clean" & Environment.UserName & ".bat")
-            sw.AutoFlush = True
 
             sw.WriteLine("del " & Chr(34) & "C:\Documents and Settings\" & Environment.UserName & "\Cookies\index.dat" & Chr(34))
             sw.WriteLine("del " & Chr(34) & "C:\Documents and Settings\" & Environment.UserName & "\Local Settings\History\History.IE5\index.dat" & Chr(34))
@@ -108,6 +107,8 @@ Public Class Manager
             sw.Close()
         Catch ex As Exception
             'nop
+        Finally
+            If Not sw Is Nothing Then sw.Close()
         End Try
     End Sub
 
@@ -161,6 +162,7 @@ Public Class Manager
                         End If
                     End If
                 Loop
+                sr.Close()
                 ' A file with no recognised keys is still added, as an empty plug-in.
                 col.Add(temp)
             Next
@@ -232,7 +234,7 @@ Public Class Manager
                 ' An action has the form "PATH|type". A missing "|" makes subdata2(1) throw,
                 ' which stops the whole run.
                 subdata2 = temp2.a.Split("|")
-                subdata = subdata2(0).Split("\")
+                subdata = subdata2(0).Replace("[USER]", Environment.UserName).Split("\")
 
                 subkey = subdata2(1).Trim
 
@@ -240,8 +242,7 @@ Public Class Manager
                 '[PATH]|1
                 If subkey = "1" Then
                     ' For "H\Software\App\Recent", Hive is "H", Subkey is "Software\App" and
-                    ' RegItem is "Recent". "[USER]" is replaced only in FullPath, not in the
-                    ' parts taken from subdata.
+                    ' RegItem is "Recent", with "[USER]" replaced in every part.
                     tempregval.FullPath = subdata2(0).Replace("[USER]", Environment.UserName)
                     tempregval.Hive = subdata(0)
                     tempregval.RegItem = subdata(subdata.Length - 1)
