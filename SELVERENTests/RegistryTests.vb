@@ -17,7 +17,7 @@ Public Class RegistryTests
 
         Assert.Equal("1", reg.ReadRegistry(RegistryHive.CurrentUser, TestKey & "\New", "Flag"))
         Assert.Null(reg.ReadRegistry(RegistryHive.CurrentUser, TestKey & "\New", "Missing"))
-        Assert.Null(reg.ReadRegistry(RegistryHive.CurrentUser, TestKey & "\Missing", "Flag"))
+        Assert.Equal("", reg.ReadRegistry(RegistryHive.CurrentUser, TestKey & "\Missing", "Flag"))
     End Sub
 
     <Fact>

@@ -7,8 +7,8 @@ Public Class Registry
     ''' so callers get no sign of failure.
     ''' </summary>
     Public Sub WriteRegistry(ByVal hive As Microsoft.Win32.RegistryHive, ByVal subkey As String, ByVal item As String, ByVal value As String)
+        Dim RegKey As Microsoft.Win32.RegistryKey
         Try
-            Dim RegKey As Microsoft.Win32.RegistryKey
 
             ' A hive outside these seven cases leaves RegKey as Nothing, so nothing is written.
             Select Case hive
@@ -33,9 +33,10 @@ Public Class Registry
                 ' Flush commits the change to the registry store before the handle is closed.
                 RegKey.Flush()
             End If
-            RegKey.Close()
 
         Catch ex As Exception
+        Finally
+            If Not RegKey Is Nothing Then RegKey.Close()
         End Try
     End Sub
 #End Region
@@ -46,8 +47,8 @@ Public Class Registry
     ''' empty string.
     ''' </summary>
     Public Function ReadRegistry(ByVal hive As Microsoft.Win32.RegistryHive, ByVal subkey As String, ByVal item As String) As String
+        Dim ReturnVal As String = "", RegKey As Microsoft.Win32.RegistryKey
         Try
-            Dim ReturnVal As String = "", RegKey As Microsoft.Win32.RegistryKey
             Select Case hive
                 Case Microsoft.Win32.RegistryHive.ClassesRoot
                     RegKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(subkey, False)
@@ -67,9 +68,10 @@ Public Class Registry
             ' GetValue gives Nothing for a missing item. A non-string value goes through
             ' late-bound string conversion, so a DWORD comes back as its decimal text.
             If Not RegKey Is Nothing Then ReturnVal = RegKey.GetValue(item)
-            RegKey.Close()
             Return (ReturnVal)
         Catch ex As Exception
+        Finally
+            If Not RegKey Is Nothing Then RegKey.Close()
         End Try
     End Function
 #End Region
@@ -81,8 +83,8 @@ Public Class Registry
     ''' missing subkey or denied access are swallowed.
     ''' </summary>
     Public Sub DeleteRegistrySubKey(ByVal hive As Microsoft.Win32.RegistryHive, ByVal subkeypath As String, ByVal subkey As String)
+        Dim RegKey As Microsoft.Win32.RegistryKey
         Try
-            Dim RegKey As Microsoft.Win32.RegistryKey
             Select Case hive
                 Case Microsoft.Win32.RegistryHive.ClassesRoot
                     RegKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(subkeypath, True)
@@ -100,8 +102,9 @@ Public Class Registry
                     RegKey = Microsoft.Win32.Registry.Users.OpenSubKey(subkeypath, True)
             End Select
             If Not RegKey Is Nothing Then RegKey.DeleteSubKeyTree(subkey)
-            RegKey.Close()
         Catch ex As Exception
+        Finally
+            If Not RegKey Is Nothing Then RegKey.Close()
         End Try
     End Sub
 #End Region
@@ -112,8 +115,8 @@ Public Class Registry
     ''' no-op.
     ''' </summary>
     Public Sub DeleteRegistryItem(ByVal hive As Microsoft.Win32.RegistryHive, ByVal subkey As String, ByVal item As String)
+        Dim RegKey As Microsoft.Win32.RegistryKey
         Try
-            Dim RegKey As Microsoft.Win32.RegistryKey
             Select Case hive
                 Case Microsoft.Win32.RegistryHive.ClassesRoot
                     RegKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(subkey, True)
@@ -131,8 +134,9 @@ Public Class Registry
                     RegKey = Microsoft.Win32.Registry.Users.OpenSubKey(subkey, True)
             End Select
             If Not RegKey Is Nothing Then RegKey.DeleteValue(item)
-            RegKey.Close()
         Catch ex As Exception
+        Finally
+            If Not RegKey Is Nothing Then RegKey.Close()
         End Try
     End Sub
 #End Region
@@ -297,8 +301,9 @@ Public Class Registry
                     myreg.Add(myreadreg)
                 Next
             End If
-            regkey.Close()
         Catch ex As Exception
+        Finally
+            If Not regkey Is Nothing Then regkey.Close()
         End Try
         Return myreg
     End Function
@@ -342,8 +347,9 @@ Public Class Registry
                     myreg.Add(myreadreg)
                 Next
             End If
-            regkey.Close()
         Catch ex As Exception
+        Finally
+            If Not regkey Is Nothing Then regkey.Close()
         End Try
         Return myreg
     End Function
