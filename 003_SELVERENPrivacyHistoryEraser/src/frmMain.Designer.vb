@@ -46,8 +46,8 @@
     Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
     Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
-    Friend WithEvents NotifyIcon1 As New System.Windows.Forms.NotifyIcon
-    Friend WithEvents ContextMenu1 As New System.Windows.Forms.ContextMenu
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents chkTempFiles As System.Windows.Forms.CheckBox
     Friend WithEvents cntErase As System.Windows.Forms.MenuItem

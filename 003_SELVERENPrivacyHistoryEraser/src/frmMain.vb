@@ -455,16 +455,20 @@ Public Class frmMain
     Private Sub EraseSelected()
         ' LOAD ERASE ICONS
         sbAction.Text = "Erasing In Progress..."
+        Dim oldIcon As System.Drawing.Icon = NotifyIcon1.Icon
         Try
             ' Relative path, resolved against the working directory. A missing or bad icon file is
-            ' ignored so the erase still runs.
+            ' ignored so the erase still runs; the icon it replaces is released.
             NotifyIcon1.Icon = New System.Drawing.Icon("x2.ico")
+            oldIcon.Dispose()
         Catch ex As Exception
         End Try
         EraseTwice()
         EraseTwice()
+        oldIcon = NotifyIcon1.Icon
         Try
             NotifyIcon1.Icon = New System.Drawing.Icon("x.ico")
+            oldIcon.Dispose()
         Catch ex As Exception
         End Try
         sbAction.Text = "Erasing Completed"
