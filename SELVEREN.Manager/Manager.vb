@@ -156,7 +156,7 @@ Public Class Manager
                             temp.PHEDescription = key(1)
                         ElseIf part = "Action".ToUpper Then
                             tempact = New SELVEREN.Objects.Action
-                            tempact.a = key(1)
+                            tempact.Value = key(1)
                             temp.Actions.Add(tempact)
                             tempact = Nothing
                         End If
@@ -233,7 +233,7 @@ Public Class Manager
 
                 ' An action has the form "PATH|type". A missing "|" makes subdata2(1) throw,
                 ' which stops the whole run.
-                subdata2 = temp2.a.Split("|")
+                subdata2 = temp2.Value.Split("|")
                 subdata = subdata2(0).Replace("[USER]", Environment.UserName).Split("\")
 
                 subkey = subdata2(1).Trim

@@ -7,13 +7,13 @@ namespace SELVEREN.Objects
 		private string _action;
 		
 		/// <summary>
-		/// Starts as "", so a never reads null until assigned.
+		/// Starts as "", so Value never reads null until assigned.
 		/// </summary>
 		public Action()
 		{
 			_action = "";
 		}
-		public string a{
+		public string Value{
 			get{ return _action;}
 			set{ _action = value;}
 		}

@@ -65,8 +65,8 @@ Public Class ManagerTests
         Assert.Equal("Writer", editor.PHEPublisher)
         Assert.Equal("Cleans the editor", editor.PHEDescription)
         Assert.Equal(2, editor.Actions.Count)
-        Assert.Equal("HKEY_CURRENT_USER\Software\Editor\Recent|1", editor.Actions(1).a)
-        Assert.Equal("HKEY_CURRENT_USER\Software\Editor\MRU|2", editor.Actions(2).a)
+        Assert.Equal("HKEY_CURRENT_USER\Software\Editor\Recent|1", editor.Actions(1).Value)
+        Assert.Equal("HKEY_CURRENT_USER\Software\Editor\MRU|2", editor.Actions(2).Value)
     End Sub
 
     <Fact>
