@@ -114,26 +114,26 @@ Public Class Manager
 
     Public Function GetPlugIns() As Collection
         Dim plugdir As String
-        Dim temp As SELVEREN.Objects.PlugIn
-        Dim tempact As SELVEREN.Objects.Action
+        Dim plugin As SELVEREN.Objects.PlugIn
+        Dim action As SELVEREN.Objects.Action
 
         Dim col As New Collection
-        Dim subdata() As String
+        Dim pathParts() As String
 
-        subdata = Reflection.Assembly.GetExecutingAssembly.Location.Split("\")
+        pathParts = Reflection.Assembly.GetExecutingAssembly.Location.Split("\")
         ' The last path segment is stripped from the assembly path, for example
         ' "C:\App\PHE.exe" becomes "C:\App\Plug-Ins".
-        plugdir = Reflection.Assembly.GetExecutingAssembly.Location.Replace(subdata(subdata.Length - 1), "") & "Plug-Ins"
+        plugdir = Reflection.Assembly.GetExecutingAssembly.Location.Replace(pathParts(pathParts.Length - 1), "") & "Plug-Ins"
 
         If Directory.Exists(plugdir) Then
-            Dim file, line, key() As String
-            Dim part As String
+            Dim file, line, parts() As String
+            Dim key As String
             ' Every file in the folder is read as a plug-in, whatever its extension.
             For Each file In Directory.GetFiles(plugdir)
                 Dim sr As New StreamReader(file)
-                temp = New SELVEREN.Objects.PlugIn
-                temp.FileName = file.Replace(plugdir & "\", "")
-                temp.FilePath = file
+                plugin = New SELVEREN.Objects.PlugIn
+                plugin.FileName = file.Replace(plugdir & "\", "")
+                plugin.FilePath = file
 
                 Do While sr.Peek > -1
                     line = sr.ReadLine
@@ -141,30 +141,30 @@ Public Class Manager
                     ' first and second "=", so anything after a second "=" is dropped. A
                     ' repeated scalar key keeps its last value, while each Action line adds a
                     ' new action.
-                    key = line.Split("=")
+                    parts = line.Split("=")
                     If line.IndexOfAny("=") > -1 Then
-                        part = key(0).ToUpper
-                        If part = "AppName".ToUpper Then
-                            temp.AppName = key(1)
-                        ElseIf part = "AppPublisher".ToUpper Then
-                            temp.AppPublisher = key(1)
-                        ElseIf part = "AppVersion".ToUpper Then
-                            temp.AppVersion = key(1)
-                        ElseIf part = "PHEPublisher".ToUpper Then
-                            temp.PHEPublisher = key(1)
-                        ElseIf part = "PHEDescription".ToUpper Then
-                            temp.PHEDescription = key(1)
-                        ElseIf part = "Action".ToUpper Then
-                            tempact = New SELVEREN.Objects.Action
-                            tempact.Value = key(1)
-                            temp.Actions.Add(tempact)
-                            tempact = Nothing
+                        key = parts(0).ToUpper
+                        If key = "AppName".ToUpper Then
+                            plugin.AppName = parts(1)
+                        ElseIf key = "AppPublisher".ToUpper Then
+                            plugin.AppPublisher = parts(1)
+                        ElseIf key = "AppVersion".ToUpper Then
+                            plugin.AppVersion = parts(1)
+                        ElseIf key = "PHEPublisher".ToUpper Then
+                            plugin.PHEPublisher = parts(1)
+                        ElseIf key = "PHEDescription".ToUpper Then
+                            plugin.PHEDescription = parts(1)
+                        ElseIf key = "Action".ToUpper Then
+                            action = New SELVEREN.Objects.Action
+                            action.Value = parts(1)
+                            plugin.Actions.Add(action)
+                            action = Nothing
                         End If
                     End If
                 Loop
                 sr.Close()
                 ' A file with no recognised keys is still added, as an empty plug-in.
-                col.Add(temp)
+                col.Add(plugin)
             Next
         End If
 
@@ -178,16 +178,16 @@ Public Class Manager
     Private Sub CleanPlugInDirectory(ByVal _path As String, ByVal _fileext As String)
         Dim filePath As String
         Dim dirPath, ext As String
-        Dim subdata() As String
+        Dim pathParts() As String
 
-        subdata = _path.Split(".")
-        ext = subdata(subdata.Length - 1)
+        pathParts = _path.Split(".")
+        ext = pathParts(pathParts.Length - 1)
         ' For "C:\X\*.tmp", ext is "tmp" and dirPath is "C:\X". Recursive calls pass plain
         ' folder paths, which contain no "\*." part and stay unchanged.
         dirPath = _path.Replace("\*." & ext, "")
 
         If Directory.Exists(dirPath) Then
-            Dim tempdir As String
+            Dim subDir As String
 
             For Each filePath In Directory.GetFiles(dirPath)
                 Try
@@ -206,10 +206,10 @@ Public Class Manager
 
             ' Directory.Delete removes only empty folders. A folder still holding non-matching
             ' or locked files stays, and the error is ignored.
-            For Each tempdir In Directory.GetDirectories(dirPath)
-                CleanPlugInDirectory(tempdir, _fileext)
+            For Each subDir In Directory.GetDirectories(dirPath)
+                CleanPlugInDirectory(subDir, _fileext)
                 Try
-                    Directory.Delete(tempdir)
+                    Directory.Delete(subDir)
                 Catch ex As Exception
                     'nop
                 End Try
@@ -218,72 +218,72 @@ Public Class Manager
     End Sub
 
     Public Sub DeletePlugIns(ByVal _plugincol As Collection)
-        Dim tempregval As SELVEREN.Registry.Registry.RegVal
-        Dim temp As SELVEREN.Objects.PlugIn
-        Dim temp2 As SELVEREN.Objects.Action
-        Dim subdata As String()
-        Dim subdata2 As String()
-        Dim subkey As String
-        Dim subdata3() As String
+        Dim entry As SELVEREN.Registry.Registry.RegVal
+        Dim plugin As SELVEREN.Objects.PlugIn
+        Dim action As SELVEREN.Objects.Action
+        Dim pathParts As String()
+        Dim actionParts As String()
+        Dim actionType As String
+        Dim systemDirParts() As String
 
-        For Each temp In _plugincol
-            For Each temp2 In temp.Actions
+        For Each plugin In _plugincol
+            For Each action In plugin.Actions
 
-                tempregval = New SELVEREN.Registry.Registry.RegVal
+                entry = New SELVEREN.Registry.Registry.RegVal
 
-                ' An action has the form "PATH|type". A missing "|" makes subdata2(1) throw,
+                ' An action has the form "PATH|type". A missing "|" makes actionParts(1) throw,
                 ' which stops the whole run.
-                subdata2 = temp2.Value.Split("|")
-                subdata = subdata2(0).Replace("[USER]", Environment.UserName).Split("\")
+                actionParts = action.Value.Split("|")
+                pathParts = actionParts(0).Replace("[USER]", Environment.UserName).Split("\")
 
-                subkey = subdata2(1).Trim
+                actionType = actionParts(1).Trim
 
                 'Full registry string, RegItem, value of RegItem is associated with.
                 '[PATH]|1
-                If subkey = "1" Then
+                If actionType = "1" Then
                     ' For "H\Software\App\Recent", Hive is "H", Subkey is "Software\App" and
                     ' RegItem is "Recent", with "[USER]" replaced in every part.
-                    tempregval.FullPath = subdata2(0).Replace("[USER]", Environment.UserName)
-                    tempregval.Hive = subdata(0)
-                    tempregval.RegItem = subdata(subdata.Length - 1)
+                    entry.FullPath = actionParts(0).Replace("[USER]", Environment.UserName)
+                    entry.Hive = pathParts(0)
+                    entry.RegItem = pathParts(pathParts.Length - 1)
 
-                    For a As Integer = 1 To subdata.Length - 2
-                        tempregval.Subkey &= subdata(a)
-                        If a < subdata.Length - 2 Then
-                            tempregval.Subkey &= "\"
+                    For a As Integer = 1 To pathParts.Length - 2
+                        entry.Subkey &= pathParts(a)
+                        If a < pathParts.Length - 2 Then
+                            entry.Subkey &= "\"
                         End If
                     Next
 
-                    DeleteRegVals(tempregval)
+                    DeleteRegVals(entry)
 
                     'Full registry string, RegItem, value of RegItem is not associated with.
                     'This deletes the registry item with the value attached.
                     '[PATH]|2
-                ElseIf subkey = "2" Then
-                    tempregval.FullPath = subdata2(0).Replace("[USER]", Environment.UserName)
-                    tempregval.Hive = subdata(0)
-                    tempregval.RegItem = subdata(subdata.Length - 1)
+                ElseIf actionType = "2" Then
+                    entry.FullPath = actionParts(0).Replace("[USER]", Environment.UserName)
+                    entry.Hive = pathParts(0)
+                    entry.RegItem = pathParts(pathParts.Length - 1)
 
-                    For a As Integer = 1 To subdata.Length - 2
-                        tempregval.Subkey &= subdata(a)
-                        If a < subdata.Length - 2 Then
-                            tempregval.Subkey &= "\"
+                    For a As Integer = 1 To pathParts.Length - 2
+                        entry.Subkey &= pathParts(a)
+                        If a < pathParts.Length - 2 Then
+                            entry.Subkey &= "\"
                         End If
                     Next
-                    DeleteRegDirs(tempregval)
+                    DeleteRegDirs(entry)
 
                     '[PATH]|3
-                ElseIf subkey = "3" Then
+                ElseIf actionType = "3" Then
                     ' [WINDOWS] becomes the second segment of the system directory, for
                     ' example "Windows" from "C:\Windows\system32".
-                    subdata3 = System.Environment.SystemDirectory.Split("\")
-                    tempregval.FullPath = subdata2(0).Replace("[USER]", Environment.UserName).Replace("[WINDOWS]", subdata3(1))
+                    systemDirParts = System.Environment.SystemDirectory.Split("\")
+                    entry.FullPath = actionParts(0).Replace("[USER]", Environment.UserName).Replace("[WINDOWS]", systemDirParts(1))
                     ' GetExtension of "C:\X\*.tmp" gives ".tmp", and of "C:\X\*.*" gives ".*",
                     ' which deletes every file.
-                    CleanPlugInDirectory(tempregval.FullPath, Path.GetExtension(tempregval.FullPath))
+                    CleanPlugInDirectory(entry.FullPath, Path.GetExtension(entry.FullPath))
                 End If
 
-                tempregval = Nothing
+                entry = Nothing
 
             Next
         Next
@@ -346,16 +346,16 @@ Public Class Manager
         End If
     End Sub
 
-    Public Sub DeleteRegDirs(ByVal temp As SELVEREN.Registry.Registry.RegVal)
-        reg.DeleteRegistrySubKey(CType(temp.Hive, Microsoft.Win32.RegistryHive), temp.Subkey, temp.RegItem)
+    Public Sub DeleteRegDirs(ByVal entry As SELVEREN.Registry.Registry.RegVal)
+        reg.DeleteRegistrySubKey(CType(entry.Hive, Microsoft.Win32.RegistryHive), entry.Subkey, entry.RegItem)
     End Sub
 
-    Public Sub DeleteRegVals(ByVal temp As SELVEREN.Registry.Registry.RegVal)
-        reg.DeleteRegistryItem(CType(temp.Hive, Microsoft.Win32.RegistryHive), temp.Subkey, temp.RegItem)
+    Public Sub DeleteRegVals(ByVal entry As SELVEREN.Registry.Registry.RegVal)
+        reg.DeleteRegistryItem(CType(entry.Hive, Microsoft.Win32.RegistryHive), entry.Subkey, entry.RegItem)
     End Sub
 
-    Public Sub DeleteFileDirs(ByVal temp As SELVEREN.Registry.Registry.RegVal)
-        CleanDirectory(temp.FullPath)
+    Public Sub DeleteFileDirs(ByVal entry As SELVEREN.Registry.Registry.RegVal)
+        CleanDirectory(entry.FullPath)
     End Sub
 
 End Class
