@@ -34,12 +34,12 @@
     Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents btnViewTasks As System.Windows.Forms.Button
-    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuViewScheduledTasks As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuScheduledTaskWizard As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuToolsMenu As System.Windows.Forms.MenuItem
     Friend WithEvents btnSchedule As System.Windows.Forms.Button
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
-    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDownloadPlugIns As System.Windows.Forms.MenuItem
     Friend WithEvents mnuHelp As System.Windows.Forms.MenuItem
     Friend WithEvents chkMPRecentFiles As System.Windows.Forms.CheckBox
     Friend WithEvents txtPlugIns As System.Windows.Forms.TextBox
@@ -65,7 +65,7 @@
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
     Friend WithEvents tabPlugIns As System.Windows.Forms.TabPage
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuUpgrade As System.Windows.Forms.MenuItem
     Friend WithEvents mnuDonate As System.Windows.Forms.MenuItem
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents tabErase As System.Windows.Forms.TabPage
@@ -153,13 +153,13 @@
         Me.mnuFileMenu = New System.Windows.Forms.MenuItem
         Me.mnuErase = New System.Windows.Forms.MenuItem
         Me.mnuExit = New System.Windows.Forms.MenuItem
-        Me.MenuItem3 = New System.Windows.Forms.MenuItem
-        Me.MenuItem4 = New System.Windows.Forms.MenuItem
-        Me.MenuItem5 = New System.Windows.Forms.MenuItem
+        Me.mnuToolsMenu = New System.Windows.Forms.MenuItem
+        Me.mnuScheduledTaskWizard = New System.Windows.Forms.MenuItem
+        Me.mnuViewScheduledTasks = New System.Windows.Forms.MenuItem
         Me.mnuHelpMenu = New System.Windows.Forms.MenuItem
         Me.mnuHelp = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.mnuDownloadPlugIns = New System.Windows.Forms.MenuItem
+        Me.mnuUpgrade = New System.Windows.Forms.MenuItem
         Me.mnuDonate = New System.Windows.Forms.MenuItem
         Me.mnuAbout = New System.Windows.Forms.MenuItem
         Me.sbAction = New System.Windows.Forms.StatusBar
@@ -704,7 +704,7 @@
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFileMenu, Me.MenuItem3, Me.mnuHelpMenu})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFileMenu, Me.mnuToolsMenu, Me.mnuHelpMenu})
         '
         'mnuFileMenu
         '
@@ -723,27 +723,27 @@
         Me.mnuExit.Index = 1
         Me.mnuExit.Text = "Exit"
         '
-        'MenuItem3
+        'mnuToolsMenu
         '
-        Me.MenuItem3.Index = 1
-        Me.MenuItem3.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem4, Me.MenuItem5})
-        Me.MenuItem3.Text = "Tools"
+        Me.mnuToolsMenu.Index = 1
+        Me.mnuToolsMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuScheduledTaskWizard, Me.mnuViewScheduledTasks})
+        Me.mnuToolsMenu.Text = "Tools"
         '
-        'MenuItem4
+        'mnuScheduledTaskWizard
         '
-        Me.MenuItem4.Index = 0
-        Me.MenuItem4.Shortcut = System.Windows.Forms.Shortcut.F8
-        Me.MenuItem4.Text = "Scheduled Task Wizard"
+        Me.mnuScheduledTaskWizard.Index = 0
+        Me.mnuScheduledTaskWizard.Shortcut = System.Windows.Forms.Shortcut.F8
+        Me.mnuScheduledTaskWizard.Text = "Scheduled Task Wizard"
         '
-        'MenuItem5
+        'mnuViewScheduledTasks
         '
-        Me.MenuItem5.Index = 1
-        Me.MenuItem5.Text = "View Scheduled Tasks"
+        Me.mnuViewScheduledTasks.Index = 1
+        Me.mnuViewScheduledTasks.Text = "View Scheduled Tasks"
         '
         'mnuHelpMenu
         '
         Me.mnuHelpMenu.Index = 2
-        Me.mnuHelpMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelp, Me.MenuItem2, Me.MenuItem1, Me.mnuDonate, Me.mnuAbout})
+        Me.mnuHelpMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelp, Me.mnuDownloadPlugIns, Me.mnuUpgrade, Me.mnuDonate, Me.mnuAbout})
         Me.mnuHelpMenu.Text = "Help"
         '
         'mnuHelp
@@ -752,15 +752,15 @@
         Me.mnuHelp.Shortcut = System.Windows.Forms.Shortcut.F1
         Me.mnuHelp.Text = "Help"
         '
-        'MenuItem2
+        'mnuDownloadPlugIns
         '
-        Me.MenuItem2.Index = 1
-        Me.MenuItem2.Text = "Download Plug-Ins"
+        Me.mnuDownloadPlugIns.Index = 1
+        Me.mnuDownloadPlugIns.Text = "Download Plug-Ins"
         '
-        'MenuItem1
+        'mnuUpgrade
         '
-        Me.MenuItem1.Index = 2
-        Me.MenuItem1.Text = "Upgrade Product"
+        Me.mnuUpgrade.Index = 2
+        Me.mnuUpgrade.Text = "Upgrade Product"
         '
         'mnuDonate
         '

@@ -325,13 +325,13 @@ Public Class frmMain
     End Sub
 
     ' UPGRADE
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub mnuUpgrade_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUpgrade.Click
         sbAction.Text = "Opening Upgrade Product"
         System.Diagnostics.Process.Start("http://www.vendor.example/upgrade.aspx")
     End Sub
 
     ' DOWNLOAD PLUG-INS
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+    Private Sub mnuDownloadPlugIns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDownloadPlugIns.Click
         sbAction.Text = "Opening Download Plug-Ins"
         System.Diagnostics.Process.Start("http://www.vendor.example/plug-ins.aspx")
     End Sub
@@ -347,14 +347,14 @@ Public Class frmMain
     End Sub
 
     ' ABOUT
-    Private Sub mnuAbout2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
+    Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         sbAction.Text = "Opening About"
         Dim objAbout As New About.frmAbout
         objAbout.ShowDialog()
     End Sub
 
     ' SCHEDULED TASK WIZARD
-    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+    Private Sub mnuScheduledTaskWizard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuScheduledTaskWizard.Click
         ShowAlert("Schedule the browsed executable ScheduledEraser.exe in your Privacy History Eraser directory when creating a scheduled task.")
         sbAction.Text = "Opening Scheduled Task Wizard"
         Dim objWizard As New ScheduledTask.ScheduledTaskWizard
@@ -362,7 +362,7 @@ Public Class frmMain
     End Sub
 
     ' VIEW SCHEDULED TASK
-    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
+    Private Sub mnuViewScheduledTasks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewScheduledTasks.Click
         sbAction.Text = "Opening Scheduled Tasks"
         Dim objWizard As New ScheduledTask.ScheduledTaskWizard
         objWizard.OpenTasks()

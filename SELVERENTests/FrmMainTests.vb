@@ -206,7 +206,7 @@ Public Class FrmMainTests
     Public Sub ViewScheduledTasksReachesTheTaskScheduler()
         Start()
 
-        form.MenuItem5.PerformClick()
+        form.mnuViewScheduledTasks.PerformClick()
 
         Assert.Equal("Opening Scheduled Tasks", form.sbAction.Text)
     End Sub
