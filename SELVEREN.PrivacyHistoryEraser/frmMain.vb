@@ -463,8 +463,8 @@ Public Class frmMain
             oldIcon.Dispose()
         Catch ex As Exception
         End Try
-        EraseTwice()
-        EraseTwice()
+        EraseAll()
+        EraseAll()
         oldIcon = NotifyIcon1.Icon
         Try
             NotifyIcon1.Icon = New System.Drawing.Icon("x.ico")
@@ -478,7 +478,7 @@ Public Class frmMain
     ''' One pass over every category, then the plug-ins. DeletePlugIns is skipped when no plug-in
     ''' was loaded.
     ''' </summary>
-    Private Sub EraseTwice()
+    Private Sub EraseAll()
         man.EraseRecDocs()
         man.EraseTempFiles()
         man.EraseIEHistory()

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The program that a scheduled task runs: with no window, one erase pass over the settings stored
-''' in the registry and the plug-ins in the Plug-Ins folder, as frmMain's EraseTwice runs it.
+''' in the registry and the plug-ins in the Plug-Ins folder, as frmMain's EraseAll runs it.
 ''' </summary>
 Module ScheduledEraser
 
