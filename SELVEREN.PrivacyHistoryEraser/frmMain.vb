@@ -57,18 +57,18 @@ Public Class frmMain
         chkRecDocs.Checked = ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\ValroVex\PrivacyHistoryEraser", "MyRecentDocs"))
         chkTempFiles.Checked = ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\ValroVex\PrivacyHistoryEraser", "TempFiles"))
         ' Checked means tracking is off: a nonzero NoRecentDocsHistory policy value ticks the box.
-        chkSaveRecDocsHistory.Checked = IIf(ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", "NoRecentDocsHistory")), 1, 0)
+        chkSaveRecDocsHistory.Checked = ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", "NoRecentDocsHistory"))
         chkIEHistory.Checked = ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\ValroVex\PrivacyHistoryEraser", "IEHistory"))
         chkIECookies.Checked = ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\ValroVex\PrivacyHistoryEraser", "IECookies"))
         chkIEFiles.Checked = ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\ValroVex\PrivacyHistoryEraser", "IEFiles"))
         chkAutoCompleteHistory.Checked = ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\ValroVex\PrivacyHistoryEraser", "AutoCompleteHistory"))
         ' Inverted: AutoSuggest "yes" means tracking is on, so the remove-tracking box stays
         ' unchecked.
-        chkSaveAutoHistory.Checked = IIf(ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\AutoComplete", "AutoSuggest")), 0, 1)
+        chkSaveAutoHistory.Checked = Not ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\AutoComplete", "AutoSuggest"))
         chkMPRecentFiles.Checked = ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\ValroVex\PrivacyHistoryEraser", "MPRecentFiles"))
         chkMPURLs.Checked = ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\ValroVex\PrivacyHistoryEraser", "MPURLs"))
         ' Inverted as well: AddToMRU 1 leaves the box unchecked.
-        chkSaveMPHistory.Checked = IIf(ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Microsoft\MediaPlayer\Preferences", "AddToMRU")), 0, 1)
+        chkSaveMPHistory.Checked = Not ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\Microsoft\MediaPlayer\Preferences", "AddToMRU"))
         chkSysTray.Checked = ToBool(reg.ReadRegistry(RegistryHive.CurrentUser, "Software\ValroVex\PrivacyHistoryEraser", "SysTray"))
         ' Counts as on only when the Run value equals the exact command chkStartUp_CheckedChanged
         ' writes, "auto" argument included.
